@@ -172,6 +172,7 @@ Partial Class FZone
         Me.Controls.Add(Me.txtZoneRadius)
         Me.Controls.Add(Me.cmdTransfer)
         Me.Controls.Add(Me.cmdClose)
+        Me.KeyPreview = True
         Me.Name = "FZone"
         Me.Text = "Zonen-Ermittlung"
         Me.ResumeLayout(False)
