@@ -107,6 +107,9 @@ Partial Public Class Main
     Private Sub Main_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' Resize can arrive before Main_Load creates FoucaultImage. In that case the box shows 0.
         Try
+            ' Mono lays out only visible anchored controls: the panel hidden by a load is shown for a
+            ' moment so that it follows the form.
+            If HasImage Then pnlGraphics.Visible = True : pnlGraphics.Visible = False
             UpdateImage()
             txtRadiusPx.Text = FoucaultImage.M_Radius
         Catch
