@@ -93,6 +93,11 @@ Public Class FoucaultXLTests
         Return New Point(CInt(sx / n), CInt(sy / n))
     End Function
 
+    ''' <summary>The side of a square photo fitted into the panel.</summary>
+    Private Function Side() As Integer
+        Return Math.Min(f.pnlGraphics.Width, f.pnlGraphics.Height)
+    End Function
+
     Private Function Radius() As Integer
         Return CInt(f.txtRadiusPx.Text)
     End Function
@@ -132,7 +137,7 @@ Public Class FoucaultXLTests
     <Fact>
     Public Sub WorkingCircleStepsAndClamps()
         LoadPhoto(Photo(400, 400))
-        Dim S = Math.Min(f.pnlGraphics.Width, f.pnlGraphics.Height), r = Radius(), c = Cross()
+        Dim S = Side(), r = Radius(), c = Cross()
         f.cmdMoreR.PerformClick()
         Assert.Equal(r + 1, Radius())
         f.cmdLessR.PerformClick()
@@ -180,9 +185,9 @@ Public Class FoucaultXLTests
     <Fact>
     Public Sub ResizeRefitsAndScalesCircle()
         LoadPhoto(Photo(400, 400))
-        Dim S = Math.Min(f.pnlGraphics.Width, f.pnlGraphics.Height), r = Radius(), c = Cross()
+        Dim S = Side(), r = Radius(), c = Cross()
         f.Size = New Size(f.Width + 200, f.Height + 200)
-        Dim S2 = Math.Min(f.pnlGraphics.Width, f.pnlGraphics.Height), k = S2 / S
+        Dim S2 = Side(), k = S2 / S
         Assert.Equal(S + 200, S2)
         Assert.Equal(CInt(k * r), Radius())
         Assert.Equal(New Point(CInt(k * c.X), CInt(k * c.Y)), Cross())
@@ -194,7 +199,7 @@ Public Class FoucaultXLTests
     <Fact>
     Public Sub GrayProfilesComeFromThePhoto()
         LoadPhoto(Photo(400, 400))
-        Dim S = Math.Min(f.pnlGraphics.Width, f.pnlGraphics.Height), c = Cross(), half = CInt(0.5 * Radius())
+        Dim S = Side(), c = Cross(), half = CInt(0.5 * Radius())
         Dim shown As Form = Nothing, left = 0, right = 0
         Modal(f.cmdFoucault, Sub(d)
                                  Dim z = CType(d, FZone)
