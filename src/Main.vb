@@ -63,12 +63,18 @@ Partial Public Class Main
             .Filter = "Image files (*;*.jpg;*.jpeg;*.gif;*.png;*.tif;*.bmp)|" _
                 & "*;*.jpg;*.jpeg;*.gif;*.png;*.tif;*.bmp"
             If .ShowDialog = DialogResult.OK Then   ' Get the file name.    
-                HasImage = True
-                ' Image.FromFile keeps the file open for as long as the image lives.
-                myImage = Image.FromFile(.FileName)
-                FoucaultImage.OriginalFoto = myImage
-                FoucaultImage.ShowZ = False
-                Me.Text = "Foucault XL - " & .FileName
+                Try
+                    Dim OldImage As Image = myImage
+                    ' Image.FromFile keeps the file open for as long as the image lives.
+                    myImage = Image.FromFile(.FileName)
+                    If Not OldImage Is Nothing Then OldImage.Dispose()
+                    HasImage = True
+                    FoucaultImage.OriginalFoto = myImage
+                    FoucaultImage.ShowZ = False
+                    Me.Text = "Foucault XL - " & .FileName
+                Catch Exc As Exception
+                    MsgBox("cmdLoad-Click --> " & Err().Description)
+                End Try
             End If
         End With
 

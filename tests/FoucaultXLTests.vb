@@ -128,7 +128,11 @@ Public Class FoucaultXLTests
         Assert.Equal(Blue, p(c.X, c.Y - 20))
         Assert.Equal(Blue, p(c.X, c.Y + 20))
 
-        LoadPhoto(Photo(200, 400))
+        Dim tall = Photo(200, 400), bad = IO.Path.Combine(Folder, Id & "-bad.png")
+        LoadPhoto(tall)
+        IO.File.WriteAllText(bad, "no photo")
+        LoadPhoto(bad)
+        Assert.Equal("Foucault XL - " & tall, f.Text)
         p = Shot()
         Assert.Equal(Color.Black.ToArgb, p(H \ 2 - 2, 2))
         Assert.NotEqual(Color.Black.ToArgb, p(H \ 2 + 2, 2))
