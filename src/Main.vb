@@ -31,6 +31,7 @@ Partial Public Class Main
         Try
             ' A fresh copy at displayed size on every click. Smoothing never builds on an earlier
             ' run, and the circle's centre and radius are used directly as pixel indices into it.
+            If Not WorkBitmap Is Nothing Then WorkBitmap.Dispose()
             WorkBitmap = New Bitmap(myImage, FoucaultImage.ScreenArea.Width, FoucaultImage.ScreenArea.Height)
             ' Must run before MakeGrayValues, which samples the centre row of the smoothed band.
             MakeMediumBand()
@@ -53,6 +54,7 @@ Partial Public Class Main
             ZoneRadiusChanged()
 
             FoucaultZone.ShowDialog()
+            FoucaultZone.Dispose()
         Catch Exc As Exception
             MsgBox("cmdFoucault-Click --> " & Err().Description)
         End Try
@@ -284,13 +286,12 @@ Partial Public Class Main
         WorkRadius = FoucaultImage.M_Radius
 
         Try
-            ' Same conversion. Invalid text ends up in the message box before any pixel changes.
+            ' Same conversion. Invalid text ends up in the message boxes before any pixel changes.
             WorkBandHalfWidth = txtBandHalfWidth.Text
 
             ' The circle widened by one column on each side, and the band rows, must lie inside
-            ' WorkBitmap. Otherwise GetPixel throws, the Catch reports it, and the columns already
-            ' written stay smoothed.
-            For x = WorkCenter.X - WorkRadius To WorkCenter.X + WorkRadius - 1
+            ' WorkBitmap. Otherwise GetPixel throws, and the Catch reports it and passes it on.
+            For x = WorkCenter.X - WorkRadius To WorkCenter.X + WorkRadius
 
                 ' jetzt in x-Richtung ueber die Dicke des Bandes addieren
                 RedSum = 0
@@ -328,6 +329,7 @@ Partial Public Class Main
 
         Catch
             MsgBox("MakeMediumBand: " & Err().Description, MsgBoxStyle.Information, "Huston, we have a problem")
+            Throw
         End Try
     End Sub
 
@@ -369,6 +371,7 @@ Partial Public Class Main
             Next i
         Catch
             MsgBox("cmdCompute_Click: " & Err().Description, MsgBoxStyle.Information, "Huston, we have a problem")
+            Throw
         End Try
     End Sub
 
