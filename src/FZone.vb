@@ -238,7 +238,7 @@ Public Class FZone
                 TextRect = New RectangleF(AValue.X, AValue.Y + 2, 30, 14)
                 e.Graphics.DrawString(CStr(Marks * X), TextFont, TextBrush, TextRect, TextFormat)
             Next
-            e.Graphics.DrawPath(BlackPen, X_Arrow())
+            Using myGraphicsPath As GraphicsPath = X_Arrow() : e.Graphics.DrawPath(BlackPen, myGraphicsPath) : End Using
             TextRect.X = LEFT_SPACE + DrawingArea.Width + 20
             TextRect.Y = TOP_SPACE + DrawingArea.Height + 2
             TextRect.Width = 80
@@ -259,7 +259,7 @@ Public Class FZone
                 TextRect = New RectangleF(0, AValue.Y, 28, 14)
                 e.Graphics.DrawString(CStr(Marks * Y), TextFont, TextBrush, TextRect, TextFormat)
             Next
-            e.Graphics.DrawPath(BlackPen, Y_Arrow())
+            Using myGraphicsPath As GraphicsPath = Y_Arrow() : e.Graphics.DrawPath(BlackPen, myGraphicsPath) : End Using
             TextRect.X = 35
             TextRect.Y = 20
             TextRect.Width = 80
@@ -268,16 +268,16 @@ Public Class FZone
             e.Graphics.DrawString("Grauwert", TextFont, TextBrush, TextRect, TextFormat)
 
             ' -- Draw Hystogramms ------------------------------------------
-            e.Graphics.DrawPath(LeftPen, MakeHystogram(LeftSide))
-            e.Graphics.DrawPath(RightPen, MakeHystogram(RightSide))
+            Using myGraphicsPath As GraphicsPath = MakeHystogram(LeftSide) : e.Graphics.DrawPath(LeftPen, myGraphicsPath) : End Using
+            Using myGraphicsPath As GraphicsPath = MakeHystogram(RightSide) : e.Graphics.DrawPath(RightPen, myGraphicsPath) : End Using
 
             ' -- Draw Blips ------------------------------------------------
             YValue.X = ZoneRadius
             YValue.Y = LeftSide(ZoneRadius)
-            e.Graphics.DrawPath(BlipPen, BlipPoint(YValue))
+            Using myGraphicsPath As GraphicsPath = BlipPoint(YValue) : e.Graphics.DrawPath(BlipPen, myGraphicsPath) : End Using
             RValue.X = ZoneRadius
             RValue.Y = RightSide(ZoneRadius)
-            e.Graphics.DrawPath(BlipPen, BlipPoint(RValue))
+            Using myGraphicsPath As GraphicsPath = BlipPoint(RValue) : e.Graphics.DrawPath(BlipPen, myGraphicsPath) : End Using
 
             ' Print Values
             txtZoneRadius.Text = Format((ZoneRadius * MirrorRadius) / 100, "#.0")

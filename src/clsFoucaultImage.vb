@@ -157,7 +157,7 @@ Public Class clsFoucaultImage
         ' gives 140.
         P_Radius = (ZoneRadius * MirrorRadius) / 100
         ZoneRadiusPixels = (P_Radius / MaxWidth) * ScreenRectangle.Width
-        ScreenGraphics.DrawEllipse(MirrorPen, MirrorCenter.X - ZoneRadiusPixels, MirrorCenter.Y - ZoneRadiusPixels, 2 * ZoneRadiusPixels, 2 * ZoneRadiusPixels)
+        ScreenGraphics.DrawEllipse(ZonePen, MirrorCenter.X - ZoneRadiusPixels, MirrorCenter.Y - ZoneRadiusPixels, 2 * ZoneRadiusPixels, 2 * ZoneRadiusPixels)
     End Sub
 
     Private Sub DrawX_Scale(ByVal screenGraphics As Graphics)
@@ -191,6 +191,7 @@ Public Class clsFoucaultImage
 		' Clipping keeps the photo and any overlay that runs past the edges inside
 		' ScreenRectangle. The clip stays set on the Graphics afterwards.
 		ScreenGraphics.Clip = ScreenReg
+		ScreenReg.Dispose()
 		' The photo is stretched to the rectangle and drawn first, so the overlays lie on top of
 		' it.
 		ScreenGraphics.DrawImage(ImageFoto, ScreenRectangle)
@@ -203,5 +204,6 @@ Public Class clsFoucaultImage
 		MirrorPen.Dispose()
 		CenterPen.Dispose()
 		BandPen.Dispose()
+		ZonePen.Dispose()
 	End Sub
 End Class

@@ -9,7 +9,7 @@ Public Class FoucaultXLTests
     ''' <summary>Photos are made in one folder that stays, as Mono's file dialog opens the last folder it used.</summary>
     Private ReadOnly Folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "FoucaultXL.Tests")).FullName
     Private ReadOnly Id As String = Guid.NewGuid().ToString()
-    Private ReadOnly Yellow As Integer = Color.Yellow.ToArgb, Blue As Integer = Color.RoyalBlue.ToArgb, Green As Integer = Color.YellowGreen.ToArgb
+    Private ReadOnly Yellow As Integer = Color.Yellow.ToArgb, Blue As Integer = Color.RoyalBlue.ToArgb, Green As Integer = Color.YellowGreen.ToArgb, Red As Integer = Color.Red.ToArgb
 
     Public Sub New()
         f.Show()
@@ -243,7 +243,7 @@ Public Class FoucaultXLTests
                        zones.Add(z.Z_Radius) : mm.Add(z.txtZoneRadius.Text)
                        levels.Add(z.txtGrayLevelLeft.Text & "/" & z.txtGrayLevelRight.Text)
                        Dim p = Shot(), x = c.X + 6
-                       While p(x, c.Y) <> Green AndAlso x < c.X + 2 * r : x += 1 : End While
+                       While p(x, c.Y) <> Red AndAlso x < c.X + 2 * r : x += 1 : End While
                        rings.Add(x - c.X)
                    End Sub
         Modal(f.cmdFoucault, Sub(d)
