@@ -329,7 +329,7 @@ Public Class FZone
     ''' <summary>
     ''' This applies the same step and clamping as the two buttons.
     ''' </summary>
-    Private Sub frmGrayDistribution_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub FZone_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Select Case e.KeyCode
             Case Keys.Left
                 e.Handled = True
