@@ -216,7 +216,7 @@ Public Class FZone
     Private Sub FZone_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim AValue As Point
         Dim X, Y As Integer
-        Dim YValue, RValue As Point
+        Dim LValue, RValue As Point
 
         Try
             ' This must run before any ConvertToScreen call, because the arrows and scaling depend
@@ -272,16 +272,16 @@ Public Class FZone
             Using myGraphicsPath As GraphicsPath = MakeHystogram(RightSide) : e.Graphics.DrawPath(RightPen, myGraphicsPath) : End Using
 
             ' -- Draw Blips ------------------------------------------------
-            YValue.X = ZoneRadius
-            YValue.Y = LeftSide(ZoneRadius)
-            Using myGraphicsPath As GraphicsPath = BlipPoint(YValue) : e.Graphics.DrawPath(BlipPen, myGraphicsPath) : End Using
+            LValue.X = ZoneRadius
+            LValue.Y = LeftSide(ZoneRadius)
+            Using myGraphicsPath As GraphicsPath = BlipPoint(LValue) : e.Graphics.DrawPath(BlipPen, myGraphicsPath) : End Using
             RValue.X = ZoneRadius
             RValue.Y = RightSide(ZoneRadius)
             Using myGraphicsPath As GraphicsPath = BlipPoint(RValue) : e.Graphics.DrawPath(BlipPen, myGraphicsPath) : End Using
 
             ' Print Values
             txtZoneRadius.Text = Format((ZoneRadius * MirrorRadius) / 100, "#.0")
-            txtGrayLevelLeft.Text = CStr(YValue.Y)
+            txtGrayLevelLeft.Text = CStr(LValue.Y)
             txtGrayLevelRight.Text = CStr(RValue.Y)
 
         Catch

@@ -140,11 +140,11 @@ Public Class clsFoucaultImage
         MirrorCenter.Y = ScreenRectangle.Top + MirrorCenterY
         ScreenGraphics.DrawLine(CenterPen, MirrorCenter.X - 5, MirrorCenter.Y, MirrorCenter.X + 5, MirrorCenter.Y)
         ScreenGraphics.DrawLine(CenterPen, MirrorCenter.X, MirrorCenter.Y - 5, MirrorCenter.X, MirrorCenter.Y + 5)
-        Dim MaskerRadiusPixels As Integer
+        Dim MirrorRadiusPixels As Integer
         ' This converts the radius from MaxWidth units to pixels of ScreenRectangle. The factor is
         ' 1 once ScreenArea has set both to the same width.
-        MaskerRadiusPixels = (MirrorRadius / MaxWidth) * ScreenRectangle.Width
-        ScreenGraphics.DrawEllipse(MirrorPen, MirrorCenter.X - MaskerRadiusPixels, MirrorCenter.Y - MaskerRadiusPixels, 2 * MaskerRadiusPixels, 2 * MaskerRadiusPixels)
+        MirrorRadiusPixels = (MirrorRadius / MaxWidth) * ScreenRectangle.Width
+        ScreenGraphics.DrawEllipse(MirrorPen, MirrorCenter.X - MirrorRadiusPixels, MirrorCenter.Y - MirrorRadiusPixels, 2 * MirrorRadiusPixels, 2 * MirrorRadiusPixels)
     End Sub
 
     Private Sub DrawZone(ByVal ScreenGraphics As Graphics)
