@@ -135,10 +135,10 @@ Partial Public Class Main
             ' Fits the image into the panel and keeps its aspect ratio. Panel 456x464 and image
             ' 1600x1200: the panel is relatively taller, so the width is 456 and the height is
             ' 1200 * 456 / 1600 = 342.
-            If (CType(pnlGraphics.Width, Double) / CType(pnlGraphics.Height, Double) > CType(myImage.Width, Double) / CType(myImage.Height, Double)) Then
-                area = New Rectangle(pnlGraphics.Left, pnlGraphics.Top, CInt(myImage.Width * (CType(pnlGraphics.Height, Double) / CType(myImage.Height, Double))), pnlGraphics.Height)
+            If (pnlGraphics.Width / pnlGraphics.Height > myImage.Width / myImage.Height) Then
+                area = New Rectangle(pnlGraphics.Left, pnlGraphics.Top, CInt(myImage.Width * (pnlGraphics.Height / myImage.Height)), pnlGraphics.Height)
             Else
-                area = New Rectangle(pnlGraphics.Left, pnlGraphics.Top, pnlGraphics.Width, CInt(myImage.Height * (CType(pnlGraphics.Width, Double) / CType(myImage.Width, Double))))
+                area = New Rectangle(pnlGraphics.Left, pnlGraphics.Top, pnlGraphics.Width, CInt(myImage.Height * (pnlGraphics.Width / myImage.Width)))
             End If
             FoucaultImage.ScreenArea = area
             Me.Invalidate()
@@ -340,7 +340,7 @@ Partial Public Class Main
         Dim WorkCenter As Point
         Dim WorkRadius As Int32     ' Abstand vom Kreismittelpunkt
         Dim GrayValue As Int32
-        Dim i, x, y As Int32
+        Dim i, x As Int32
         WorkCenter.X = FoucaultImage.M_CenterX
         WorkCenter.Y = FoucaultImage.M_CenterY
         WorkRadius = FoucaultImage.M_Radius
