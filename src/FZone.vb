@@ -226,7 +226,7 @@ Public Class FZone
             ScaleFactorY = DrawingArea.Height / MAX_Y
 
             ' -- Draw X-Axis and Markers ----------------------------------
-            e.Graphics.DrawLine(BlackPen, ConvertToScreen(0, 0), ConvertToScreen(100, 0))
+            e.Graphics.DrawLine(BlackPen, ConvertToScreen(0, 0), ConvertToScreen(MAX_X, 0))
             X = 20
             For Marks As Integer = 1 To 5
                 AValue = ConvertToScreen(Marks * X, 0)
@@ -247,7 +247,7 @@ Public Class FZone
             e.Graphics.DrawString("Radius [%]", TextFont, TextBrush, TextRect, TextFormat)
 
             ' -- Draw Y-Axis and Markers --------------------------------
-            e.Graphics.DrawLine(BlackPen, ConvertToScreen(0, 0), ConvertToScreen(0, 255))
+            e.Graphics.DrawLine(BlackPen, ConvertToScreen(0, 0), ConvertToScreen(0, MAX_Y))
             Y = 50
             For Marks As Integer = 1 To 5
                 AValue = ConvertToScreen(0, Marks * Y)
